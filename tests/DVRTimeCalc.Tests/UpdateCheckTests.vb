@@ -33,7 +33,7 @@ Public Class UpdateCheckTests
 
     <Fact>
     Sub StartWithUpdateCheckShowsForm2ForANewerVersion()
-        Dim site As Process = StartUpdateSite("<p>DVR Time Calculator=v5.0.9=old.zip</p><p>DVR Time Calculator=v5.1.0=files/new.zip</p>")
+        Dim site As Process = StartUpdateSite("<p>DVR Time Calculator=v5.2.0=a.zip</p><p>DVR Time Calculator=v5.1.0=b.zip</p>")
         Try
             My.Settings.Reset()
             My.Settings.isFirstRun = False
@@ -44,9 +44,9 @@ Public Class UpdateCheckTests
             Assert.True(notice.Visible)
             Assert.Equal("v5.0.1", notice.Label6.Text)
             Assert.Equal("v5.1.0", notice.Label7.Text)
-            notice.Close()
             form.Close()
         Finally
+            My.MyProject.Forms.Form2.Close()
             site.Kill()
         End Try
     End Sub
