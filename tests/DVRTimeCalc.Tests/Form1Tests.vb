@@ -54,8 +54,10 @@ Public Class Form1Tests
         Dim form As Form1 = ShowForm1()
         Try
             Assert.Equal(Color.Tomato.ToArgb(), DrawSelected(form.ComboBox4).ToArgb())
-            form.ListBox1.Items.Add(New String("W"c, 80))
+            form.ListBox1.Items.Add("x")
             Assert.Equal(Color.SeaGreen.ToArgb(), DrawSelected(form.ListBox1).ToArgb())
+            form.ListBox1.Items(0) = New String("W"c, 80)
+            DrawSelected(form.ListBox1)
             Assert.True(form.ListBox1.HorizontalExtent > 300)
 
             Dim e As New MeasureItemEventArgs(form.CreateGraphics(), 0, 1)
