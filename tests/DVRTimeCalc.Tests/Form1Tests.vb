@@ -2,6 +2,7 @@ Public Class Form1Tests
 
     <Fact>
     Sub StartShowsPanel2WithDefaultSelectionsAndBlankResults()
+        ResetSettings()
         Dim form As Form1 = ShowForm1()
         Try
             Assert.True(form.Panel2.Visible)
@@ -23,6 +24,7 @@ Public Class Form1Tests
 
     <Fact>
     Sub DraggingTitleLabelMovesTheFormWithTheSameGrabPoint()
+        ResetSettings()
         Dim form As Form1 = ShowForm1()
         Try
             Dim start As Point = form.Location
@@ -51,6 +53,7 @@ Public Class Form1Tests
 
     <Fact>
     Sub OwnerDrawnItemsFillTheSelectionAndWidenTheList()
+        ResetSettings()
         Dim form As Form1 = ShowForm1()
         Try
             Assert.Equal(Color.Tomato.ToArgb(), DrawSelected(form.ComboBox4).ToArgb())
@@ -70,6 +73,7 @@ Public Class Form1Tests
 
     <Fact>
     Sub NumberOnlyBoxesRefuseAnyCharacterButDigitsAndEditingKeys()
+        ResetSettings()
         Dim form As Form1 = ShowForm1()
         Try
             For Each box As TextBox In {form.TextBox2, form.TextBox20}

@@ -6,7 +6,7 @@ Public Class SettingsTests
         My.Settings.TimeDiff1 = "1,2,30,15,x"
         My.Settings.SavedTimeDiff10 = "0,0,1,0,y"
         My.Settings.SavedTimeName1 = "Front door"
-        Dim form As Form1 = ShowForm1AsStored()
+        Dim form As Form1 = ShowForm1()
         Try
             Assert.Empty(form.ListBox1.Items)
             My.Settings.Reload()
@@ -19,13 +19,12 @@ Public Class SettingsTests
 
     <Fact>
     Sub LaterRunListsStoredOffsetsAndNamesAndSelectsTheNtpServer()
-        My.Settings.Reset()
-        My.Settings.isFirstRun = False
+        ResetSettings()
         My.Settings.TimeDiff1 = "1,2,30,15,x"
         My.Settings.TimeDiff4 = "0,0,5,0,y"
         My.Settings.SavedTimeName3 = "Front door"
         My.Settings.ntp = 2
-        Dim form As Form1 = ShowForm1AsStored()
+        Dim form As Form1 = ShowForm1()
         Try
             Assert.Equal({"1 Days, 2 Hrs, 30 Mins, 15 Secs x", "0 Days, 0 Hrs, 5 Mins, 0 Secs y"}, form.ListBox1.Items.Cast(Of String)())
             Dim names As String() = Enumerable.Repeat("empty", 10).ToArray()
@@ -39,6 +38,7 @@ Public Class SettingsTests
 
     <Fact>
     Sub ClosingStoresTheUpdateChoice()
+        ResetSettings()
         Dim form As Form1 = ShowForm1()
         form.CheckBox1.Checked = True
         form.Close()

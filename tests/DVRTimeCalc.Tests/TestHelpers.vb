@@ -4,17 +4,14 @@ Imports System.Reflection
 
 Module TestHelpers
 
-    ''' <summary>
-    ''' Puts every setting back to its default, as a later run with nothing stored would see it,
-    ''' and shows a new Form1, which runs Form1_Load.
-    ''' </summary>
-    Function ShowForm1() As Form1
+    ''' <summary>Puts every setting back to its default, as a later run with nothing stored would see it.</summary>
+    Sub ResetSettings()
         My.Settings.Reset()
         My.Settings.isFirstRun = False
-        Return ShowForm1AsStored()
-    End Function
+    End Sub
 
-    Function ShowForm1AsStored() As Form1
+    ''' <summary>Shows a new Form1, which runs Form1_Load on the settings as they stand.</summary>
+    Function ShowForm1() As Form1
         Dim form As New Form1()
         form.Show()
         Return form

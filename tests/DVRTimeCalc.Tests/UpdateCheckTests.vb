@@ -35,10 +35,9 @@ Public Class UpdateCheckTests
     Sub StartWithUpdateCheckShowsForm2ForANewerVersion()
         Dim site As Process = StartUpdateSite("<p>DVR Time Calculator=v5.2.0=a.zip</p><p>DVR Time Calculator=v5.1.0=b.zip</p>")
         Try
-            My.Settings.Reset()
-            My.Settings.isFirstRun = False
+            ResetSettings()
             My.Settings.updateonstartup = CheckState.Checked
-            Dim form As Form1 = ShowForm1AsStored()
+            Dim form As Form1 = ShowForm1()
             Assert.True(form.CheckBox1.Checked)
             Dim notice As Form2 = My.MyProject.Forms.Form2
             Assert.True(notice.Visible)
@@ -55,6 +54,7 @@ Public Class UpdateCheckTests
     Sub UpdateCheckShowsNothingWithoutANewerVersion()
         Dim site As Process = StartUpdateSite("DVR Time Calculator=v5.0.1=same.zip")
         Try
+            ResetSettings()
             Dim form As Form1 = ShowForm1()
             form.AutoUpdateStartup()
             Assert.False(My.MyProject.Forms.Form2.Visible)
