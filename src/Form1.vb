@@ -7,7 +7,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' This keeps the leading "v" so it has the same shape as the version taken from the update
-    ''' page, which it is compared against as a string.
+    ''' page. Both are compared as version numbers, without the "v".
     ''' </summary>
     Dim CurrentVersion As String = "v5.0.1"
     Dim ProgramName As String = "DVR Time Calculator"
@@ -81,9 +81,10 @@ Partial Public Class Form1
         ' in a message box instead of being thrown.
         Dim webRequest As HttpWebRequest = CType(Net.HttpWebRequest.Create(sitename2), HttpWebRequest)
         Try
-            Dim webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse)
-            Dim reader As New StreamReader(webResponse.GetResponseStream())
-            Dim sourcecode As String = reader.ReadToEnd
+            Dim sourcecode As String
+            Using webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse), reader As New StreamReader(webResponse.GetResponseStream())
+                sourcecode = reader.ReadToEnd
+            End Using
 
             ' ProgramName goes into the pattern as is, so it must match the name used on the
             ' update page exactly. The lazy group stops at the first ".zip" after the version.
@@ -100,10 +101,9 @@ Partial Public Class Form1
                 GetVerLink = CutpartsL(2)
             Next
 
-            ' GetVer and CurrentVersion are compared as strings, character by character, not as
-            ' numbers. If no line matched, GetVer is still Nothing, which VB compares as an empty
-            ' string, so the update form is not shown.
-            If GetVer > CurrentVersion Then
+            ' GetVer and CurrentVersion are compared as version numbers, so v10.0.0 is newer than
+            ' v5.0.1. If no line matched, GetVer is still Nothing, so the update form is not shown.
+            If GetVer <> "" AndAlso New Version(GetVer.Substring(1)) > New Version(CurrentVersion.Substring(1)) Then
                 Form2.Show()
                 Form2.Label6.Text = CurrentVersion
                 Form2.Label7.Text = GetVer
@@ -222,9 +222,10 @@ Partial Public Class Form1
             ' HorizontalExtent only ever grows, with 15 pixels of padding. It is widened only when
             ' an item is actually drawn, so a long item that has not been drawn yet does not widen
             ' it.
-            Dim g As Graphics = sender.CreateGraphics
-            Dim horizontalSize As Integer = g.MeasureString(sender.Items(e.Index).ToString(), e.Font).Width
-            If horizontalSize > sender.HorizontalExtent Then sender.HorizontalExtent = horizontalSize + 15
+            Using g As Graphics = sender.CreateGraphics
+                Dim horizontalSize As Integer = g.MeasureString(sender.Items(e.Index).ToString(), e.Font).Width
+                If horizontalSize > sender.HorizontalExtent Then sender.HorizontalExtent = horizontalSize + 15
+            End Using
 
         Catch ex As Exception
         End Try
@@ -241,9 +242,10 @@ Partial Public Class Form1
                 e.Graphics.DrawString(ListBox2.GetItemText(ListBox2.Items(e.Index)), e.Font, BrushDrawText, e.Bounds, StringFormat.GenericDefault)
             End Using
             e.DrawFocusRectangle()
-            Dim g As Graphics = sender.CreateGraphics
-            Dim horizontalSize As Integer = g.MeasureString(sender.Items(e.Index).ToString(), e.Font).Width
-            If horizontalSize > sender.HorizontalExtent Then sender.HorizontalExtent = horizontalSize + 15
+            Using g As Graphics = sender.CreateGraphics
+                Dim horizontalSize As Integer = g.MeasureString(sender.Items(e.Index).ToString(), e.Font).Width
+                If horizontalSize > sender.HorizontalExtent Then sender.HorizontalExtent = horizontalSize + 15
+            End Using
 
         Catch ex As Exception
         End Try
