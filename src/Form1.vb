@@ -428,7 +428,7 @@ Partial Public Class Form1
     ''' This always adds exactly ten items, one per saved slot, with "empty" for unused ones. That
     ''' keeps list index i matching slot i+1.
     ''' </summary>
-    Public Function RefreshList2()
+    Public Sub RefreshList2()
         ListBox2.Items.Clear()
 
         If Not My.Settings.SavedTimeName1 = "" Then
@@ -482,6 +482,6 @@ Partial Public Class Form1
             ListBox2.Items.Add("empty")
         End If
 
-    End Function
+    End Sub
 
 End Class
