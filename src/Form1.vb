@@ -345,46 +345,41 @@ Partial Public Class Form1
             ' In VB, a string compared with Nothing is equal when it is empty too, so slots
             ' cleared to "" on first run are skipped here.
             If Not My.Settings.TimeDiff1 = Nothing Then
-                Dim mark = My.Settings.TimeDiff1
                 ' A stored offset needs at least five comma-separated fields: days, hours,
                 ' minutes, seconds, then text placed after "Secs". Fewer fields throw, and nothing
                 ' in Load catches that. For example, "1,2,30,15,x" becomes "1 Days, 2 Hrs, 30
                 ' Mins, 15 Secs x".
-                Dim datlol() As String = mark.Split(",")
+                Dim fields() As String = My.Settings.TimeDiff1.Split(",")
 
-                Dim added As String = datlol(0) & " Days, " & datlol(1) & " Hrs, " & datlol(2) & " Mins, " & datlol(3) & " Secs " & datlol(4)
+                Dim added As String = fields(0) & " Days, " & fields(1) & " Hrs, " & fields(2) & " Mins, " & fields(3) & " Secs " & fields(4)
 
                 ListBox1.Items.Add(added)
             End If
             If Not My.Settings.TimeDiff2 = Nothing Then
-                Dim mark = My.Settings.TimeDiff2
-                Dim datlol() As String = mark.Split(",")
+                Dim fields() As String = My.Settings.TimeDiff2.Split(",")
 
-                Dim added As String = datlol(0) & " Days, " & datlol(1) & " Hrs, " & datlol(2) & " Mins, " & datlol(3) & " Secs " & datlol(4)
+                Dim added As String = fields(0) & " Days, " & fields(1) & " Hrs, " & fields(2) & " Mins, " & fields(3) & " Secs " & fields(4)
 
                 ListBox1.Items.Add(added)
             End If
             If Not My.Settings.TimeDiff3 = Nothing Then
-                Dim mark = My.Settings.TimeDiff3
-                Dim datlol() As String = mark.Split(",")
+                Dim fields() As String = My.Settings.TimeDiff3.Split(",")
 
-                Dim added As String = datlol(0) & " Days, " & datlol(1) & " Hrs, " & datlol(2) & " Mins, " & datlol(3) & " Secs " & datlol(4)
+                Dim added As String = fields(0) & " Days, " & fields(1) & " Hrs, " & fields(2) & " Mins, " & fields(3) & " Secs " & fields(4)
 
                 ListBox1.Items.Add(added)
             End If
             If Not My.Settings.TimeDiff4 = Nothing Then
-                Dim mark = My.Settings.TimeDiff4
-                Dim datlol() As String = mark.Split(",")
+                Dim fields() As String = My.Settings.TimeDiff4.Split(",")
 
-                Dim added As String = datlol(0) & " Days, " & datlol(1) & " Hrs, " & datlol(2) & " Mins, " & datlol(3) & " Secs " & datlol(4)
+                Dim added As String = fields(0) & " Days, " & fields(1) & " Hrs, " & fields(2) & " Mins, " & fields(3) & " Secs " & fields(4)
 
                 ListBox1.Items.Add(added)
             End If
             If Not My.Settings.TimeDiff5 = Nothing Then
-                Dim mark = My.Settings.TimeDiff5
-                Dim datlol() As String = mark.Split(",")
+                Dim fields() As String = My.Settings.TimeDiff5.Split(",")
 
-                Dim added As String = datlol(0) & " Days, " & datlol(1) & " Hrs, " & datlol(2) & " Mins, " & datlol(3) & " Secs " & datlol(4)
+                Dim added As String = fields(0) & " Days, " & fields(1) & " Hrs, " & fields(2) & " Mins, " & fields(3) & " Secs " & fields(4)
 
                 ListBox1.Items.Add(added)
             End If
