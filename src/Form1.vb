@@ -96,9 +96,9 @@ Partial Public Class Form1
                 ' Splitting a match such as "DVR Time Calculator=v5.1.0=path.zip" on "=" gives the
                 ' name, then "v5.1.0", then "path.zip". If several lines match, the last one wins
                 ' because each pass overwrites GetVer and GetVerLink.
-                Dim CutpartsL() As String = Split(m.ToString, "=")
-                GetVer = CutpartsL(1)
-                GetVerLink = CutpartsL(2)
+                Dim parts() As String = Split(m.ToString, "=")
+                GetVer = parts(1)
+                GetVerLink = parts(2)
             Next
 
             ' GetVer and CurrentVersion are compared as version numbers, so v10.0.0 is newer than
