@@ -12,9 +12,9 @@ Partial Public Class Form1
     Dim CurrentVersion As String = "v5.0.1"
     Dim ProgramName As String = "DVR Time Calculator"
 
-    Dim sitename2 As String = "http://updates.example/check/updateCHK.html"
-    Dim GetVer As String
-    Dim GetVerLink As String
+    Dim UpdatePageUrl As String = "http://updates.example/check/updateCHK.html"
+    Dim PageVersion As String
+    Dim PageVersionLink As String
     Dim drag As Boolean
     Dim mousex As Integer
     Dim mousey As Integer
@@ -79,7 +79,7 @@ Partial Public Class Form1
         ' This runs synchronously from Form1_Load, so the form does not finish loading until the
         ' response arrives or the request fails. Any failure, including a bad response, is shown
         ' in a message box instead of being thrown.
-        Dim webRequest As HttpWebRequest = CType(Net.HttpWebRequest.Create(sitename2), HttpWebRequest)
+        Dim webRequest As HttpWebRequest = CType(Net.HttpWebRequest.Create(UpdatePageUrl), HttpWebRequest)
         Try
             Dim sourcecode As String
             Using webResponse As HttpWebResponse = CType(webRequest.GetResponse(), HttpWebResponse), reader As New StreamReader(webResponse.GetResponseStream())
@@ -95,18 +95,19 @@ Partial Public Class Form1
             For Each m In mc
                 ' Splitting a match such as "DVR Time Calculator=v5.1.0=path.zip" on "=" gives the
                 ' name, then "v5.1.0", then "path.zip". If several lines match, the last one wins
-                ' because each pass overwrites GetVer and GetVerLink.
+                ' because each pass overwrites PageVersion and PageVersionLink.
                 Dim parts() As String = Split(m.ToString, "=")
-                GetVer = parts(1)
-                GetVerLink = parts(2)
+                PageVersion = parts(1)
+                PageVersionLink = parts(2)
             Next
 
-            ' GetVer and CurrentVersion are compared as version numbers, so v10.0.0 is newer than
-            ' v5.0.1. If no line matched, GetVer is still Nothing, so the update form is not shown.
-            If GetVer <> "" AndAlso New Version(GetVer.Substring(1)) > New Version(CurrentVersion.Substring(1)) Then
+            ' PageVersion and CurrentVersion are compared as version numbers, so v10.0.0 is newer
+            ' than v5.0.1. If no line matched, PageVersion is still Nothing, so the update form is
+            ' not shown.
+            If PageVersion <> "" AndAlso New Version(PageVersion.Substring(1)) > New Version(CurrentVersion.Substring(1)) Then
                 Form2.Show()
                 Form2.Label6.Text = CurrentVersion
-                Form2.Label7.Text = GetVer
+                Form2.Label7.Text = PageVersion
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
